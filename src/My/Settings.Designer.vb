@@ -42,6 +42,78 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Host() As String
+            Get
+                Return CType(Me("Host"),String)
+            End Get
+            Set
+                Me("Host") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Usuario() As String
+            Get
+                Return CType(Me("Usuario"),String)
+            End Get
+            Set
+                Me("Usuario") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Clave() As String
+            Get
+                Return CType(Me("Clave"),String)
+            End Get
+            Set
+                Me("Clave") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Carpeta() As String
+            Get
+                Return CType(Me("Carpeta"),String)
+            End Get
+            Set
+                Me("Carpeta") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.fabrikam.example/actualizaciones")>  _
+        Public Property URL_Descarga() As String
+            Get
+                Return CType(Me("URL_Descarga"),String)
+            End Get
+            Set
+                Me("URL_Descarga") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Carpeta_Descarga() As String
+            Get
+                Return CType(Me("Carpeta_Descarga"),String)
+            End Get
+            Set
+                Me("Carpeta_Descarga") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
