@@ -13,24 +13,24 @@ Public Class ActualizacionesPruebas
 
     <Fact>
     Public Sub DescargarYActualizarEjecutaLaActualizacionYLaSaca()
-        Dim Ventana As PopupForm = VentanaConUnaNueva()
-        Ventana.btnActualizar.PerformClick()
-        Dim Registro As String = Entorno.Descargas & "instalaciones.txt"
-        Assert.True(Entorno.Esperar(Function() File.Exists(Registro)))
-        Assert.StartsWith("PRECIOS_20250415.exe,", File.ReadAllText(Registro))
-        Assert.False(Ventana.lvNuevas.Visible)
-        Assert.False(Generales.VerifiarSiExistenNuevas())
-        Ventana.Dispose()
+        Using Ventana As PopupForm = VentanaConUnaNueva()
+            Ventana.btnActualizar.PerformClick()
+            Dim Registro As String = Entorno.Descargas & "instalaciones.txt"
+            Assert.True(Entorno.Esperar(Function() File.Exists(Registro)))
+            Assert.StartsWith("PRECIOS_20250415.exe,", File.ReadAllText(Registro))
+            Assert.False(Ventana.lvNuevas.Visible)
+            Assert.False(Generales.VerifiarSiExistenNuevas())
+        End Using
     End Sub
 
     <Fact>
     Public Sub DescartarLaSacaSinEjecutarla()
-        Dim Ventana As PopupForm = VentanaConUnaNueva()
-        Ventana.btnDescartar.PerformClick()
-        Assert.False(Directory.Exists(Entorno.Descargas))
-        Assert.False(Ventana.lvNuevas.Visible)
-        Assert.False(Generales.VerifiarSiExistenNuevas())
-        Ventana.Dispose()
+        Using Ventana As PopupForm = VentanaConUnaNueva()
+            Ventana.btnDescartar.PerformClick()
+            Assert.False(Directory.Exists(Entorno.Descargas))
+            Assert.False(Ventana.lvNuevas.Visible)
+            Assert.False(Generales.VerifiarSiExistenNuevas())
+        End Using
     End Sub
 
     Private Function VentanaConUnaNueva() As PopupForm
