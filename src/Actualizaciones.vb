@@ -29,8 +29,9 @@ Public Class Actualizaciones
                         Dim Actualizacion As New Actualizacion
                         Actualizacion.Archivo = a(0)
 
-                        If IsDate(a(1)) Then
-                            Actualizacion.Fecha = a(1)
+                        Dim FechaGuardada As Date
+                        If Date.TryParseExact(a(1), "dd/MM/yyyy", Nothing, Globalization.DateTimeStyles.None, FechaGuardada) Then
+                            Actualizacion.Fecha = FechaGuardada
 
                         Else
                             Actualizacion.Fecha = New Date(2000, 1, 1)
@@ -166,7 +167,7 @@ Public Class Actualizacion
             Mes = Val(Mid(a(1), 5, 2))
             Dia = Val(Mid(a(1), 7, 2))
 
-            If Dia < 1 Or Dia > 31 Or Mes < 1 Or Mes > 12 Or Año < 2000 Or Año > 2025 Then
+            If Dia < 1 Or Dia > 31 Or Mes < 1 Or Mes > 12 Or Año < 2000 Then
                 Fecha = Nothing
             Else
                 Fecha = New Date(Año, Mes, Dia)

@@ -47,11 +47,12 @@ Module Generales
         Try
             ' The value name is the product name, so repeated calls overwrite one startup entry
             ' instead of adding another.
-            Dim rk As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
-            With rk
-                .OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
-                .SetValue(CurrentUser, Application.ExecutablePath.ToString) 'Reemplaza nuestras variables
-            End With
+            Using rk As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
+                With rk
+                    .OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)?.Close()
+                    .SetValue(CurrentUser, Application.ExecutablePath.ToString) 'Reemplaza nuestras variables
+                End With
+            End Using
             ' An empty string means success; on failure the exception message is returned.
             Return ""
 

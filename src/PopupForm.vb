@@ -21,6 +21,8 @@ Public Class PopupForm
             Me.UpdateControls()
             btnVerificar.Enabled = True
         Catch ex As Exception
+            btnVerificar.Enabled = True
+            lbAccion.Text = "Error:" + ex.Message
             MsgBox("Error:" + ex.Message, MsgBoxStyle.Exclamation, "Atención")
         End Try
     End Sub

@@ -3,12 +3,12 @@ Public Class ActualizacionesPruebas
     <Fact>
     Public Sub LaVerificacionTraeLaMasNuevaDeCadaTipoSinLasYaRealizadas()
         Entorno.Preparar()
-        For Each Nombre In {"PRECIOS_20250301.exe", "PRECIOS_20250415.exe", "RUBROS_20241110.exe", "LISTAS_20250101.exe"}
+        For Each Nombre In {"PRECIOS_20250301.exe", "PRECIOS_20261201.exe", "PRECIOS_20250415.exe", "RUBROS_20241110.exe", "LISTAS_20250101.exe"}
             Entorno.Publicar(Nombre)
         Next
         File.WriteAllLines(Application.StartupPath & "/actualizaciones", {"LISTAS,01/01/2025"})
         Assert.True(Generales.VerifiarSiExistenNuevas())
-        Assert.Equal({"PRECIOS_20250415.exe", "RUBROS_20241110.exe"}, Generales.Nuevas.Select(Function(a) a.NombreArchivo).OrderBy(Function(n) n))
+        Assert.Equal({"PRECIOS_20261201.exe", "RUBROS_20241110.exe"}, Generales.Nuevas.Select(Function(a) a.NombreArchivo).OrderBy(Function(n) n))
     End Sub
 
     <Fact>

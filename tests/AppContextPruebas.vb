@@ -11,6 +11,7 @@ Public Class AppContextPruebas
         Next
         Using Contexto As New VL_Check_Update.AppContext
         End Using
+        Clave = Registry.CurrentUser.OpenSubKey(Inicio)
         Assert.Contains(Application.ExecutablePath, Clave.GetValueNames().Select(Function(n) CStr(Clave.GetValue(n))))
     End Sub
 
