@@ -12,7 +12,7 @@ Public Class Actualizaciones_FTP
 
     Public Sub New()
         Dim Configuracion As New Configuracion
-        Configuracion.LeeerConfiguracion()
+        Configuracion.LeerConfiguracion()
         Host = Configuracion.Host
         Usuario = Configuracion.Usuario
         Clave = Configuracion.Clave

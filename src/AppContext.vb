@@ -29,7 +29,7 @@ Public Class AppContext
         tmTimer.Stop()
         tmTimer.Interval = 3600000
         ' The updates window starts the timer again when it closes.
-        If Generales.VerifiarSiExistenNuevas() Then
+        If Generales.VerificarSiExistenNuevas() Then
             Generales.ShowDialogMain()
         Else
             tmTimer.Start()

@@ -6,7 +6,7 @@ Public Class Configuracion
     Public Property URL_Descarga As String
     Public Property Carpeta_Descarga As String
 
-    Public Sub LeeerConfiguracion()
+    Public Sub LeerConfiguracion()
         Host = My.Settings.Host
         Usuario = My.Settings.Usuario
         Clave = My.Settings.Clave

@@ -62,7 +62,7 @@ Module Generales
         Return Ret
     End Function
 
-    Public Function VerifiarSiExistenNuevas() As Boolean
+    Public Function VerificarSiExistenNuevas() As Boolean
         Dim Existentes As New Actualizaciones_FTP
         Existentes.Cargar()
         ' Both the available and the applied lists are reduced with GetMaximos before comparing.

@@ -13,7 +13,7 @@ Public Class PopupForm
             lbAccion.Text = "Verificando...."
             lbAccion.ForeColor = Color.Green
             Application.DoEvents()
-            If Generales.VerifiarSiExistenNuevas() Then
+            If Generales.VerificarSiExistenNuevas() Then
                 Log.Agregar("Se encontraron nuevas actualizaciones")
             Else
                 Log.Agregar("No se encontraron nuevas actualizaciones")

@@ -3,7 +3,7 @@ Public Class frmConfiguracion
     Private Configuracion As New Configuracion
 
     Private Sub frmConfiguracion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Configuracion.LeeerConfiguracion()
+        Configuracion.LeerConfiguracion()
         txtHost.Text = Configuracion.Host
         txtUsuario.Text = Configuracion.Usuario
         txtClave.Text = Configuracion.Clave

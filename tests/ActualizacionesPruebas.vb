@@ -7,7 +7,7 @@ Public Class ActualizacionesPruebas
             Entorno.Publicar(Nombre)
         Next
         File.WriteAllLines(Application.StartupPath & "/actualizaciones", {"LISTAS,01/01/2025"})
-        Assert.True(Generales.VerifiarSiExistenNuevas())
+        Assert.True(Generales.VerificarSiExistenNuevas())
         Assert.Equal({"PRECIOS_20261201.exe", "RUBROS_20241110.exe"}, Generales.Nuevas.Select(Function(a) a.NombreArchivo).OrderBy(Function(n) n))
     End Sub
 
@@ -19,7 +19,7 @@ Public Class ActualizacionesPruebas
             Assert.True(Entorno.Esperar(Function() File.Exists(Registro)))
             Assert.StartsWith("PRECIOS_20250415.exe,", File.ReadAllText(Registro))
             Assert.False(Ventana.lvNuevas.Visible)
-            Assert.False(Generales.VerifiarSiExistenNuevas())
+            Assert.False(Generales.VerificarSiExistenNuevas())
         End Using
     End Sub
 
@@ -29,7 +29,7 @@ Public Class ActualizacionesPruebas
             Ventana.btnDescartar.PerformClick()
             Assert.False(Directory.Exists(Entorno.Descargas))
             Assert.False(Ventana.lvNuevas.Visible)
-            Assert.False(Generales.VerifiarSiExistenNuevas())
+            Assert.False(Generales.VerificarSiExistenNuevas())
         End Using
     End Sub
 
@@ -49,7 +49,7 @@ Public Class ActualizacionesPruebas
         Entorno.Publicar("PRECIOS_20250415.exe")
         Assert.NotEqual("", New Actualizaciones_FTP().Download("NOEXISTE_20250101.exe"))
         Dim Configuracion As New Configuracion
-        Configuracion.LeeerConfiguracion()
+        Configuracion.LeerConfiguracion()
         Configuracion.Carpeta_Descarga = ""
         Configuracion.GuardarConfiguracion()
         Assert.NotEqual("", New Actualizaciones_FTP().Download("PRECIOS_20250415.exe"))
