@@ -42,7 +42,7 @@ Module Generales
 
 
     Public Function AgregarAlInicio()
-        Dim CurrentUser As String = Application.ProductName.ToString
+        Dim Producto As String = Application.ProductName
         Dim Ret As String = ""
         Try
             ' The value name is the product name, so repeated calls overwrite one startup entry
@@ -50,14 +50,14 @@ Module Generales
             Using rk As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
                 With rk
                     .OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)?.Close()
-                    .SetValue(CurrentUser, Application.ExecutablePath.ToString) 'Reemplaza nuestras variables
+                    .SetValue(Producto, Application.ExecutablePath) 'Reemplaza nuestras variables
                 End With
             End Using
             ' An empty string means success; on failure the exception message is returned.
             Return ""
 
         Catch ex As Exception
-            Ret = ex.Message.ToString
+            Ret = ex.Message
         End Try
         Return Ret
     End Function
