@@ -35,9 +35,6 @@ Public Class Actualizaciones_FTP
             Dim Linea As String
             For Each Linea In Lineas
 
-                Dim Posicion As Integer
-                Posicion = Linea.IndexOf("_")
-
                 Dim PosicionDeEspacio As Integer
                 PosicionDeEspacio = Linea.LastIndexOf(" ")
 

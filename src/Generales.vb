@@ -102,7 +102,7 @@ Public Class Log
     Public Shared Function Abrir()
         Try
             Dim proc As New ProcessStartInfo("notepad.exe", archivo)
-            Dim cmd As Process = Process.Start(proc)
+            Process.Start(proc)
             Return True
         Catch ex As Exception
             Return False
